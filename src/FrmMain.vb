@@ -372,8 +372,8 @@ Public Class FrmMain
         CboxGeoid.Text = GetSetting("2GDA", "Settings", "Geoid", "AusGeoid2020")
         ToolTip1.SetToolTip(Label4, "Ellipsoidal Elevation")
         ToolTip1.SetToolTip(Label24, "Ellipsoidal Elevation")
-        If My.Computer.FileSystem.FileExists(System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\logo.png") = True Then
-            PbLogo.Image = Image.FromFile(System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\logo.png")
+        If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), "logo.png")) = True Then
+            PbLogo.Image = Image.FromFile(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), "logo.png"))
         End If
         ' Without an answer from the geoid host, all geoid controls are hidden at start-up.
         If HaveInternetConnection() = False Then
