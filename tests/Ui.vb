@@ -1,3 +1,6 @@
+' The forms of one program share one message loop, so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the program as its users do (My.Application on a thread of its own) and runs a test's
 ''' body on that thread once the main window waits for input; then closes the window.
@@ -57,5 +60,23 @@ Friend Module Ui
         tmr.Dispose()
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Assert.True(seen, "no window opened")
+    End Sub
+
+    ''' <summary>The text of a message box that Mono's MessageBox shows.</summary>
+    Function MessageText(dlg As Form) As String
+        Return dlg.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dlg)
+    End Function
+
+    ''' <summary>Types text into a box as a user does: the focus moves into it and its text is replaced.</summary>
+    Sub Type(box As Control, text As String)
+        box.Focus()
+        Application.DoEvents()
+        box.Text = text
+    End Sub
+
+    ''' <summary>Moves the focus to a control, so the one that had it is left.</summary>
+    Sub Leave(toBox As Control)
+        toBox.Focus()
+        Application.DoEvents()
     End Sub
 End Module
