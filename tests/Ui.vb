@@ -30,7 +30,7 @@ Friend Module Ui
             End Sub)
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("The program did not close")
+        If Not t.Join(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The program did not close")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
