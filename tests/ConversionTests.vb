@@ -26,7 +26,7 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub LatLongToUtmAndBack()
-        Dim northing, easting As Object
+        Dim northing As Object = Nothing, easting As Object = Nothing
         Dim zone As Object = ITRF2GDA.Calculate_Zone(144.4248679)
         Assert.Equal(55, zone)
         ITRF2GDA.ConvertLatLongtoUTM(-37.951033417, 144.424867889, northing, easting, zone)
