@@ -796,6 +796,7 @@ Partial Class FrmMain
         Me.lblGMURL.AutoSize = True
         Me.lblGMURL.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.lblGMURL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblGMURL.UseCompatibleTextRendering = True
         Me.lblGMURL.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblGMURL.Location = New System.Drawing.Point(326, 140)
         Me.lblGMURL.Name = "lblGMURL"

@@ -34,6 +34,8 @@ Public Class MapLinkTests
                               Dim centre = frm.BtnGM.PointToScreen(New Drawing.Point(frm.BtnGM.Width \ 2, frm.BtnGM.Height \ 2))
                               Assert.True(Pointer($"mousemove {centre.X} {centre.Y}", Function() frm.lblGMURL.Visible), "no hover")
                               Assert.Equal(Address, frm.lblGMURL.Text)
+                              ' Mono draws no line of text in a label too low to hold it.
+                              Assert.True(frm.lblGMURL.ClientSize.Height >= frm.lblGMURL.Font.Height, "address not drawn")
                               Dim names = {"BROWSER", "XDG_DATA_HOME", "XDG_DATA_DIRS"}
                               Dim saved = names.Select(AddressOf Environment.GetEnvironmentVariable).ToArray
                               For Each n In names
