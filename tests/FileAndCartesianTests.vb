@@ -130,6 +130,7 @@ Public Class FileAndCartesianTests
         Ui.RunProgram(Sub(frm)
                           frm.BtnCart.PerformClick()
                           Dim cart = _2GDA.My.MyProject.Forms.FrmCart
+                          Assert.True(cart.Visible)
                           Ui.Type(cart.Tbx, "-4645751.749129")
                           Ui.Type(cart.Tby, "2553041.741397")
                           Ui.Type(cart.Tbz, "-3534971.248156")

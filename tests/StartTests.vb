@@ -50,15 +50,4 @@ Public Class StartTests
                                         End Sub)
                       End Sub)
     End Sub
-
-    <Fact>
-    Public Sub CartesianToLLOpens()
-        Ui.RunProgram(Sub(frm)
-                          frm.BtnCart.PerformClick()
-                          Dim cart = _2GDA.My.MyProject.Forms.FrmCart
-                          Assert.True(cart.Visible)
-                          cart.BntClose.PerformClick()
-                          Assert.False(cart.Visible)
-                      End Sub)
-    End Sub
 End Class
