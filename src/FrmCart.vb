@@ -44,10 +44,10 @@ Public Class FrmCart
 
         ' Zone comes from the displayed longitude in 6-degree bands starting at -180, so 151.2
         ' gives Floor(331.2 / 6) + 1 = 56.
-        zone = Floor((Val(Tblon.Text) + 180) / 6) + 1
+        zone = Floor((CDbl(Tblon.Text) + 180) / 6) + 1
 
-        lat = Val(Tblat.Text)
-        lon = Val(Tblon.Text)
+        lat = CDbl(Tblat.Text)
+        lon = CDbl(Tblon.Text)
 
         ITRF2GDA.ConvertLatLongtoUTM(lat, lon, northing, easting, zone)
 

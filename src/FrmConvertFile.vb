@@ -27,9 +27,9 @@ Public Class FrmConvertFile
             End If
 
             sr = My.Computer.FileSystem.OpenTextFileReader(TbInputFile.Text)
-            ' The output path swaps ".csv" for "_output.csv" (e.g. "pts.csv" becomes
+            ' The output path swaps the file's extension for "_output.csv" (e.g. "pts.CSV" becomes
             ' "pts_output.csv"), and False overwrites any existing file of that name.
-            sw = My.Computer.FileSystem.OpenTextFileWriter(TbInputFile.Text.Replace(".csv", "_output.csv"), False)
+            sw = My.Computer.FileSystem.OpenTextFileWriter(IO.Path.ChangeExtension(TbInputFile.Text, Nothing) & "_output.csv", False)
             sw.WriteLine("STATION,LATITUDE,LONGITUDE,ELLIPSHTM,ZONE,EASTING,NORTHING,EPOCH_DATE,NEW_DATUM,ORIGINAL_DATUM")
 
             Do Until sr.EndOfStream
@@ -65,7 +65,7 @@ Public Class FrmConvertFile
                             ' may have one or two digits, but the month needs two.
                             If DateTime.TryParseExact(SplitString(4),
                                   "d/MM/yyyy",
-                                  Nothing,
+                                  Globalization.CultureInfo.InvariantCulture,
                                   Globalization.DateTimeStyles.None,
                                   dt) Then
                                 p1.ReadingDateTime = dt
@@ -87,7 +87,7 @@ Public Class FrmConvertFile
                             LbOutput.Items.Add(_Error_Message)
                         End If
 
-                        sw.WriteLine(SplitString(0) & "," & Format(p2.Latitude, "#0.00000000") & "," & Format(p2.Longitude, "#0.00000000") & "," & Format(p2.EllipsHT, "#0.000") & "," & Format(zone, "00") & "," & Format(Easting, "#0.000") & "," & Format(Northing, "#0.000") & "," & Format(p2.ReadingDateTime, "dd/MM/yyyy") & "," & Output_Horz_Datum & "," & CbDatum.Text)
+                        sw.WriteLine(SplitString(0) & "," & p2.Latitude.ToString("#0.00000000", Globalization.CultureInfo.InvariantCulture) & "," & p2.Longitude.ToString("#0.00000000", Globalization.CultureInfo.InvariantCulture) & "," & p2.EllipsHT.ToString("#0.000", Globalization.CultureInfo.InvariantCulture) & "," & Format(zone, "00") & "," & Easting.ToString("#0.000", Globalization.CultureInfo.InvariantCulture) & "," & Northing.ToString("#0.000", Globalization.CultureInfo.InvariantCulture) & "," & p2.ReadingDateTime.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture) & "," & Output_Horz_Datum & "," & CbDatum.Text)
 
                     Else
                         LbOutput.Items.Add("Skipping Line" & Line_Number)

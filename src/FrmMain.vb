@@ -185,6 +185,7 @@ Public Class FrmMain
                 Tbzout.Text = Z.ToString
             Else
                 MessageBox.Show(msg)
+                Exit Sub
             End If
         End If
         ' This reads the output boxes, so it has to stay after they are filled.
@@ -236,9 +237,9 @@ Public Class FrmMain
         Tblonout3.Text = lonstrings(2)
 
         ''Calc UTM & Zone
-        zone = Math.Floor((Val(Tblonout.Text) + 180.0) / 6.0) + 1
+        zone = Math.Floor((CDbl(Tblonout.Text) + 180.0) / 6.0) + 1
         ' The output zone uses the same formula as DoUTM, applied to the output longitude.
-        ITRF2GDA.ConvertLatLongtoUTM(Val(Tblatout.Text), Val(Tblonout.Text), Northing, Easting, zone)
+        ITRF2GDA.ConvertLatLongtoUTM(CDbl(Tblatout.Text), CDbl(Tblonout.Text), Northing, Easting, zone)
 
         Tbeastout.Text = Format(Easting, "#0.000")
         Tbnorthout.Text = Format(Northing, "#0.000")
@@ -315,7 +316,7 @@ Public Class FrmMain
             webDriver.FindElement(OpenQA.Selenium.By.Id("latitude")).Displayed)
                 ' The sign is dropped before typing, so a southern latitude of -33.86 is entered
                 ' as 33.86. Longitude and height go in exactly as the output boxes show them.
-                driver.FindElement(OpenQA.Selenium.By.XPath("//*[@id='latitude']")).SendKeys(Math.Abs(Val(Tblatout.Text)).ToString)
+                driver.FindElement(OpenQA.Selenium.By.XPath("//*[@id='latitude']")).SendKeys(Math.Abs(CDbl(Tblatout.Text)).ToString)
                 driver.FindElement(OpenQA.Selenium.By.XPath("//*[@id='longitude']")).SendKeys(Tblonout.Text)
                 driver.FindElement(OpenQA.Selenium.By.XPath("//*[@id='height']")).SendKeys(Tbelevout.Text)
                 driver.FindElement(OpenQA.Selenium.By.XPath("//*[@id='submitButton']")).Submit()
@@ -333,7 +334,7 @@ Public Class FrmMain
                 ' N is ellipsoidal height minus AHD height. For example, 50.000 - 27.500 = 22.500.
                 ' It is worked out from the rounded text in the boxes, so it carries the
                 ' three-decimal rounding of both.
-                TbN.Text = Format(Val(Tbelevout.Text) - Val(TbAhd.Text), "#0.000")
+                TbN.Text = Format(CDbl(Tbelevout.Text) - CDbl(TbAhd.Text), "#0.000")
                 driver.Close()
                 driver.Quit()
             End Using

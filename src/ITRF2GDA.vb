@@ -411,6 +411,7 @@ Public Class ITRF2GDA
         Zm = TAUZ + CorrZ
         'Convert Cartesian Coordinates to LL
         XYZtoLL(Xm, Ym, Zm, CorrectionPoint.Latitude, CorrectionPoint.Longitude, CorrectionPoint.EllipsHT)
+        CorrectionPoint.Datum = Shift_Value.Output_Datum
         Convert_Point = CorrectionPoint
 
     End Function
@@ -729,7 +730,7 @@ Public Class ITRF2GDA
         'x ** 5 
         Dim x5poly As Double = 5.0 + 28.0 * tf2 + 24.0 * tf4 + 6.0 * nuf2001 + 8.0 * tf2 * nuf2001
         'x ** 6 
-        Dim x6poly As Double = -61.0 - 90.0 * tf2 - 45.0 * tf4 - 107.0 * nuf2001 + 162.0 * Math.Pow(nuf2001, 2.0)
+        Dim x6poly As Double = -61.0 - 90.0 * tf2 - 45.0 * tf4 - 107.0 * nuf2001 + 162.0 * tf2 * nuf2001
         'x ** 7 
         Dim x7poly As Double = -61.0 - 662.0 * tf2 - 1320.0 * tf4 - 720.0 * (tf4 * tf2)
         'x ** 8 

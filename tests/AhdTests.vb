@@ -17,6 +17,10 @@ Public Class AhdTests
                           Assert.InRange(CDbl(frm.TbN.Text), 22.2, 22.7)
                           Assert.Equal(CDbl(frm.Tbelevout.Text), CDbl(frm.TbAhd.Text) + CDbl(frm.TbN.Text), 0.0015)
                           Assert.Equal("", frm.Label29.Text)
+                          ' Under a decimal comma N is still the difference of the heights shown.
+                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                          frm.BntTransform.PerformClick()
+                          Assert.Equal(CDbl(frm.Tbelevout.Text), CDbl(frm.TbAhd.Text) + CDbl(frm.TbN.Text), 0.0015)
 
                           ' An address the page host does not serve: the form never comes.
                           frm.CboxGeoid.Tag = "https://geodesyapps.ga.gov.au/missing"

@@ -77,9 +77,11 @@ Public Class FileAndCartesianTests
 
     <Fact>
     Public Sub ConvertFileTakesADroppedFileAndLabelsGda2020()
-        Dim path = Csv("dropped.csv", "STATION,LATITUDE,LONGITUDE,HEIGHT", "P1,-33.875,151.2093,50")
+        Dim path = Csv("dropped.CSV", "STATION,LATITUDE,LONGITUDE,HEIGHT", "P1,-33.875,151.2093,50")
         WithConvertFile("GDA94",
                         Sub(conv)
+                            ' The file is still written with decimal points under a decimal comma.
+                            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
                             Assert.Equal("Ouput GDA2020", conv.LblOutput.Text)
                             Dim data As New DataObject(DataFormats.FileDrop, {path})
                             Dim drag As New DragEventArgs(data, 0, 10, 10, DragDropEffects.All, DragDropEffects.None)
@@ -93,6 +95,7 @@ Public Class FileAndCartesianTests
         Dim row = IO.File.ReadAllLines(IO.Path.Combine(folder, "dropped_output.csv"))(1).Split(","c)
         Assert.Equal(-33.8749873169, CDbl(row(1)), 0.00000001)
         Assert.Equal({"GDA2020", "GDA94"}, row.Skip(8))
+        Assert.Equal(10, row.Length)
     End Sub
 
     <Fact>
@@ -143,6 +146,11 @@ Public Class FileAndCartesianTests
                           Assert.Equal(334380.614, CDbl(cart.Tbeast.Text), 0.01)
                           Assert.Equal(6250260.788, CDbl(cart.Tbnorth.Text), 0.01)
                           Assert.Equal("56", cart.Tbzone.Text)
+                          ' Under a decimal comma the UTM boxes are worked from the whole degrees shown.
+                          Dim easting = CDbl(cart.Tbeast.Text)
+                          Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                          cart.BntProcess.PerformClick()
+                          Assert.Equal(Format(easting, "#.000"), cart.Tbeast.Text)
                           cart.BntClose.PerformClick()
                           Assert.False(cart.Visible)
                       End Sub)

@@ -109,6 +109,11 @@ Public Class MainWindowTests
                               frm.CbOutput.SelectedItem = "ITRF2008"
                               frm.CboxGeoid.SelectedItem = "AusGeoid98"
                               frm.BntTransform.PerformClick()
+                              ' Under a decimal comma the output UTM is worked from the whole degrees shown.
+                              Dim easting = CDbl(frm.Tbeastout.Text)
+                              Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                              frm.BntTransform.PerformClick()
+                              Assert.Equal(Format(easting, "#0.000"), frm.Tbeastout.Text)
                           End Sub)
             Ui.RunProgram(Sub(frm)
                               Assert.Equal("AGD84", frm.Cbdatum.Text)
