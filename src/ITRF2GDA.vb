@@ -638,40 +638,38 @@ Public Class ITRF2GDA
     ''' the caller applies the UTM scale factor and false origin.
     ''' </summary>
     Private Shared Sub MapLatLonToXY(phi As Double, lambda As Double, lambda0 As Double, ByRef xy() As Double)
-        Dim ep2, calcNu, calcNu2, calc1, calc2, calc3, calc4, calc5, tan2, tmp0, tmp2, tmp3, tmp4, delta_lambda As Object
+        Dim ep2, nu, nu2, l3coef, l4coef, l5coef, l6coef, l7coef, l8coef, tan2, t, delta_lambda As Object
         'Precalculate ep2 
         ep2 = ((Math.Pow(a, 2.0) - Math.Pow(sm_b, 2.0)) / Math.Pow(sm_b, 2.0))
         'Precalculate nu2 
-        calcNu2 = ep2 * Math.Pow(Math.Cos(phi), 2.0)
+        nu2 = ep2 * Math.Pow(Math.Cos(phi), 2.0)
         'Precalculate nu 
-        calcNu = (Math.Pow(a, 2.0) / (sm_b * Math.Sqrt(1 + calcNu2)))
+        nu = (Math.Pow(a, 2.0) / (sm_b * Math.Sqrt(1 + nu2)))
         'Precalculate t
-        tmp0 = Math.Tan(phi)
-        tan2 = tmp0 * tmp0
-        tmp2 = tan2 * tan2 * tan2 - tmp0 ^ 6
-        tmp3 = lambda - lambda0
-        delta_lambda = tmp3
+        t = Math.Tan(phi)
+        tan2 = t * t
+        delta_lambda = lambda - lambda0
         '/* We are using lambda_0 and lambda 
         'and have put it into delta_lambda 
         'notation. Shouldn't make any 
         'difference.
         ' */
         'coefficient for the l^3 term
-        tmp4 = 1.0 - tan2 + calcNu2
+        l3coef = 1.0 - tan2 + nu2
         'coefficient for the l^4 term
-        calc1 = 5.0 - tan2 + 9 * calcNu2 + 4.0 * (calcNu2 * calcNu2)
+        l4coef = 5.0 - tan2 + 9 * nu2 + 4.0 * (nu2 * nu2)
         'coefficient for the l^5 term
-        calc2 = 5.0 - 18.0 * tan2 + tan2 * tan2 + 14.0 * calcNu2 - 58.0 * tan2 * calcNu2
+        l5coef = 5.0 - 18.0 * tan2 + tan2 * tan2 + 14.0 * nu2 - 58.0 * tan2 * nu2
         'coefficient for the l^6 term
-        calc3 = 61.0 - 58.0 * tan2 + tan2 * tan2 + 270.0 * calcNu2 - 330.0 * tan2 * calcNu2
+        l6coef = 61.0 - 58.0 * tan2 + tan2 * tan2 + 270.0 * nu2 - 330.0 * tan2 * nu2
         'coefficient for the l^7 term
-        calc4 = 61.0 - 479.0 * tan2 + 179.0 * (tan2 * tan2) - tan2 * tan2 * tan2
+        l7coef = 61.0 - 479.0 * tan2 + 179.0 * (tan2 * tan2) - tan2 * tan2 * tan2
         'coefficient for the l^8 term
-        calc5 = 1385.0 - 3111.0 * tan2 + 543.0 * (tan2 * tan2) - tan2 * tan2 * tan2
+        l8coef = 1385.0 - 3111.0 * tan2 + 543.0 * (tan2 * tan2) - tan2 * tan2 * tan2
         'Calculate easting (x)
-        xy(0) = calcNu * Math.Cos(phi) * delta_lambda + (calcNu / 6.0 * Math.Pow(Math.Cos(phi), 3.0) * tmp4 * delta_lambda ^ 3) + (calcNu / 120.0 * Math.Pow(Math.Cos(phi), 5.0) * calc2 * delta_lambda ^ 5) + (calcNu / 5040.0 * Math.Pow(Math.Cos(phi), 7.0) * calc4 * delta_lambda ^ 7)
+        xy(0) = nu * Math.Cos(phi) * delta_lambda + (nu / 6.0 * Math.Pow(Math.Cos(phi), 3.0) * l3coef * delta_lambda ^ 3) + (nu / 120.0 * Math.Pow(Math.Cos(phi), 5.0) * l5coef * delta_lambda ^ 5) + (nu / 5040.0 * Math.Pow(Math.Cos(phi), 7.0) * l7coef * delta_lambda ^ 7)
         'Calculate northing (y)
-        xy(1) = ArcLengthOfMeridian(phi) + (tmp0 / 2.0 * calcNu * Math.Pow(Math.Cos(phi), 2.0) * delta_lambda ^ 2) + (tmp0 / 24.0 * calcNu * Math.Pow(Math.Cos(phi), 4.0) * calc1 * delta_lambda ^ 4) + (tmp0 / 720.0 * calcNu * Math.Pow(Math.Cos(phi), 6.0) * calc3 * delta_lambda ^ 6) + (tmp0 / 40320.0 * calcNu * Math.Pow(Math.Cos(phi), 8.0) * calc5 * delta_lambda ^ 8)
+        xy(1) = ArcLengthOfMeridian(phi) + (t / 2.0 * nu * Math.Pow(Math.Cos(phi), 2.0) * delta_lambda ^ 2) + (t / 24.0 * nu * Math.Pow(Math.Cos(phi), 4.0) * l4coef * delta_lambda ^ 4) + (t / 720.0 * nu * Math.Pow(Math.Cos(phi), 6.0) * l6coef * delta_lambda ^ 6) + (t / 40320.0 * nu * Math.Pow(Math.Cos(phi), 8.0) * l8coef * delta_lambda ^ 8)
     End Sub
     ''' <summary>
     ''' philambda is filled in place. An array is a reference even when passed ByVal, so the
@@ -686,9 +684,9 @@ Public Class ITRF2GDA
         'Precalculate cos (phif) 
         Dim cf As Double = Math.Cos(phif)
         'Precalculate nuf2 
-        Dim nuf2001 As Double = ep2 * Math.Pow(cf, 2.0)
+        Dim nuf2 As Double = ep2 * Math.Pow(cf, 2.0)
         'Precalculate nf 
-        Dim Nf As Double = (Math.Pow(a, 2.0) / (sm_b * Math.Sqrt(1 + nuf2001)))
+        Dim Nf As Double = (Math.Pow(a, 2.0) / (sm_b * Math.Sqrt(1 + nuf2)))
         Dim nfpow As Double = Nf
         'Precalculate tf 
         Dim tf As Double = Math.Tan(phif)
@@ -722,15 +720,15 @@ Public Class ITRF2GDA
         'Precalculate polynomial coefficients for x ** n. 
         '-- x ** 1 does not have a polynomial coefficient.
         'x ** 2 
-        Dim x2poly As Double = -1.0 - nuf2001
+        Dim x2poly As Double = -1.0 - nuf2
         'x ** 3 
-        Dim x3poly As Double = -1.0 - 2 * tf2 - nuf2001
+        Dim x3poly As Double = -1.0 - 2 * tf2 - nuf2
         'x ** 4 
-        Dim x4poly As Double = 5.0 + 3.0 * tf2 + 6.0 * nuf2001 - 6.0 * tf2 * nuf2001 - 3.0 * Math.Pow(nuf2001, 2.0) - 9.0 * tf2 * Math.Pow(nuf2001, 2.0)
+        Dim x4poly As Double = 5.0 + 3.0 * tf2 + 6.0 * nuf2 - 6.0 * tf2 * nuf2 - 3.0 * Math.Pow(nuf2, 2.0) - 9.0 * tf2 * Math.Pow(nuf2, 2.0)
         'x ** 5 
-        Dim x5poly As Double = 5.0 + 28.0 * tf2 + 24.0 * tf4 + 6.0 * nuf2001 + 8.0 * tf2 * nuf2001
+        Dim x5poly As Double = 5.0 + 28.0 * tf2 + 24.0 * tf4 + 6.0 * nuf2 + 8.0 * tf2 * nuf2
         'x ** 6 
-        Dim x6poly As Double = -61.0 - 90.0 * tf2 - 45.0 * tf4 - 107.0 * nuf2001 + 162.0 * tf2 * nuf2001
+        Dim x6poly As Double = -61.0 - 90.0 * tf2 - 45.0 * tf4 - 107.0 * nuf2 + 162.0 * tf2 * nuf2
         'x ** 7 
         Dim x7poly As Double = -61.0 - 662.0 * tf2 - 1320.0 * tf4 - 720.0 * (tf4 * tf2)
         'x ** 8 
