@@ -95,13 +95,13 @@ Public Class ITRF2GDA
         ' use MyConversion.Latitude, MyConversion.Longitude & MyConversion.EllipsHT
 
         Dim TAUX, TAUY, TAUZ As Double
-        Dim DrawDateTime As DateTime = CDate("1 Jan 1994")
-        Dim Read_DateandTime As DateTime = CDate("1 Jan 2020")
+        Dim Epoch1994 As DateTime = CDate("1 Jan 1994")
+        Dim Epoch2020 As DateTime = CDate("1 Jan 2020")
         ' Half a day is added to the reading, and the span is counted from midnight of the
         ' reference date. A reading at 00:00 on 1 Jan 2021 gives 366.5 days, which is 366.5 /
         ' 365.25 ≈ 1.0034 years after the 2020 epoch.
-        Dim DrawDate_RefDate As TimeSpan = My_Point.ReadingDateTime.AddDays(0.5) - DrawDateTime.Date
-        Dim Read_DateandTime_RefDate As TimeSpan = My_Point.ReadingDateTime.AddDays(0.5) - Read_DateandTime.Date
+        Dim Since1994 As TimeSpan = My_Point.ReadingDateTime.AddDays(0.5) - Epoch1994.Date
+        Dim Since2020 As TimeSpan = My_Point.ReadingDateTime.AddDays(0.5) - Epoch2020.Date
         Dim Shift_Value As New Datum_Shift
         Dim X, Y, Z, CorrX, CorrY, CorrZ, Xm, Ym, Zm As Double
         ' The point starts at zero latitude, longitude and height, so the unknown-datum path
@@ -114,19 +114,18 @@ Public Class ITRF2GDA
         ' them.
         If Input_Datum = Datum.ITRF2014 Then
             'Get date/time difference is in years
-            Delta_Time = Read_DateandTime_RefDate.TotalDays / 365.25
+            Delta_Time = Since2020.TotalDays / 365.25
         Else
             'Get date/time difference is in years
-            Delta_Time = DrawDate_RefDate.TotalDays / 365.25
+            Delta_Time = Since1994.TotalDays / 365.25
         End If
         ' The reverse is made by negating every parameter. With part-per-billion scale and
         ' milliarcsecond rotations this inverts the forward result to first order only, so a
         ' forward then backward round trip can leave a tiny residual.
         If Backwards = True Then Forwards = -1 Else Forwards = 1 ' (calculate = 1 or reverse the calculation = -1)
-        ' The Case labels are the numeric Datum values. Any value outside them, including None,
-        ' falls to Case Else.
-        Select Case UCase(Input_Datum)
-            Case 1
+        ' Any Datum value without a Case of its own, including None, falls to Case Else.
+        Select Case Input_Datum
+            Case Datum.ITRF1996
                 'From ITRF1996 Paper Downloaded from http://icsm.gov.au/gda/#Additional_Information
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = 24.54 * Forwards 'tx
@@ -149,9 +148,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to ITRF1996
                     Shift_Value.Output_Datum = Datum.ITRF1996
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 2
+            Case Datum.ITRF1997
                 'From ITRF1997 Paper Downloaded from http://icsm.gov.au/gda/#Additional_Information
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -14.63 * Forwards 'tx
@@ -173,9 +172,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to ITRF1997
                     Shift_Value.Output_Datum = Datum.ITRF1997
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 3
+            Case Datum.ITRF2000
                 'From ITRF2000 Paper Downloaded from http://icsm.gov.au/gda/#Additional_Information
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -45.91 * Forwards 'tx
@@ -196,9 +195,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to ITRF2000
                     Shift_Value.Output_Datum = Datum.ITRF2000
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 4
+            Case Datum.ITRF2005
                 'From ITRF2005 Paper Downloaded from http://icsm.gov.au/gda/#Additional_Information
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -79.73 * Forwards 'tx
@@ -219,10 +218,10 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to ITRF2005
                     Shift_Value.Output_Datum = Datum.ITRF2005
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
 
-            Case 5
+            Case Datum.ITRF2008
                 'From ITRF2008 Paper Downloaded from http://icsm.gov.au/gda/#Additional_Information
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -84.68 * Forwards 'tx
@@ -243,9 +242,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to ITRF2008
                     Shift_Value.Output_Datum = Datum.ITRF2008
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 6
+            Case Datum.ITRF2014
                 'From GDA2020 Paper (pg 10) Date(22 March 2019) Downloaded from http://icsm.gov.au/gda-2020
                 Shift_Value.Name = Input_Datum
                 ' Only the rotation rates are non-zero. At the 2020 epoch (Delta_Time 0) the point
@@ -268,9 +267,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA2020
                 Else 'else set the datum type to ITRF2014
                     Shift_Value.Output_Datum = Datum.ITRF2014
-                    Shift_Value.Name = 11
+                    Shift_Value.Name = Datum.GDA2020
                 End If
-            Case 10
+            Case Datum.GDA94
                 'From GDA94 (type 10) to GDA2020 (type 11) Paper (pg 10) Date(22 March 2019) Downloaded from http://icsm.gov.au/gda-2020
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = 61.55 * Forwards           'tx
@@ -291,11 +290,11 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA2020
                 Else 'else set the datum type to GDA94
                     Shift_Value.Output_Datum = Datum.GDA94
-                    Shift_Value.Name = 11
+                    Shift_Value.Name = Datum.GDA2020
                 End If
             ' Every value here is the negation of the GDA94 case. Converting from GDA2020 forwards
             ' therefore gives the same result as converting from GDA94 with Backwards set.
-            Case 11
+            Case Datum.GDA2020
                 'From GDA2020 to GDA94 Paper (pg 10) Date(22 March 2019) Downloaded from http://icsm.gov.au/gda-2020
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -61.55 * Forwards           'tx
@@ -316,9 +315,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else 'else set the datum type to GDA2020
                     Shift_Value.Output_Datum = Datum.GDA2020
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 13
+            Case Datum.AGD66
                 'From AGD66 (type 13) to GDA94 (type 10) Paper (pg 13) http://unsd.un.org/Geoinfo/Bulletins/Bulletin81.pdf
                 Shift_Value.Name = Input_Datum
                 ' Translations of this size are over 100 metres once the / 1000 below turns them
@@ -342,9 +341,9 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else                               'else set the datum type to AGD66 (13)
                     Shift_Value.Output_Datum = Datum.AGD66
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
-            Case 12
+            Case Datum.AGD84
 
                 Shift_Value.Name = Input_Datum
                 Shift_Value.Tx = -117763 * Forwards           'tx
@@ -365,7 +364,7 @@ Public Class ITRF2GDA
                     Shift_Value.Output_Datum = Datum.GDA94
                 Else                               'else set the datum type to AGD84 (12)
                     Shift_Value.Output_Datum = Datum.AGD84
-                    Shift_Value.Name = 10
+                    Shift_Value.Name = Datum.GDA94
                 End If
             Case Else
                 ' An unknown datum returns the all-zero point from above, not an exception. The
@@ -377,29 +376,22 @@ Public Class ITRF2GDA
         End Select
         'Conversion to Cartesian Coordinates
         LLtoXYZ(My_Point.Latitude, My_Point.Longitude, My_Point.EllipsHT, X, Y, Z)
-        Dim DeltaT As Double
 
         ' Each value is the parameter plus rate × years, then converted from millimetres to
         ' metres. For ITRF2008, Tx -84.68 and Tbarx 1.42 over 10 years give (-84.68 + 14.2) / 1000
         ' = -0.07048 m.
-        DeltaT = (Shift_Value.Tx + Shift_Value.Tbarx * Delta_Time) / 1000
-        TAUX = DeltaT
-        DeltaT = (Shift_Value.Ty + Shift_Value.Tbary * Delta_Time) / 1000
-        TAUY = DeltaT
-        DeltaT = (Shift_Value.Tz + Shift_Value.Tbarz * Delta_Time) / 1000
-        TAUZ = DeltaT
+        TAUX = (Shift_Value.Tx + Shift_Value.Tbarx * Delta_Time) / 1000
+        TAUY = (Shift_Value.Ty + Shift_Value.Tbary * Delta_Time) / 1000
+        TAUZ = (Shift_Value.Tz + Shift_Value.Tbarz * Delta_Time) / 1000
         ' Parts per billion become a multiplier here: 9.71 ppb gives S = 1.00000000971.
         Dim DeltaS As Double = (Shift_Value.Sc + Shift_Value.Sbarc * Delta_Time) * 1.0E-9 ' Scale Factor
         Dim S As Double = 1 + DeltaS
         ' Milliarcseconds / 1000 gives arcseconds, and one arcsecond is π / 648000 ≈ 4.8481368e-6
         ' radians. For example, the ITRF2014 rxbar of 1.50379 mas per year over 2 years gives
         ' 3.00758 mas ≈ 1.458e-8 rad.
-        DeltaT = (Shift_Value.Rx + Shift_Value.Rbarx * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
-        Dim RTX As Double = DeltaT
-        DeltaT = (Shift_Value.Ry + Shift_Value.Rbary * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
-        Dim RTY As Double = DeltaT
-        DeltaT = (Shift_Value.Rz + Shift_Value.Rbarz * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
-        Dim RTZ As Double = DeltaT
+        Dim RTX As Double = (Shift_Value.Rx + Shift_Value.Rbarx * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
+        Dim RTY As Double = (Shift_Value.Ry + Shift_Value.Rbary * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
+        Dim RTZ As Double = (Shift_Value.Rz + Shift_Value.Rbarz * Delta_Time) / 1000 * 4.84813681109536E-06 ' Convert from milliarcseconds to radians
         ' This is a small-angle rotation matrix: sines are replaced by the angles and cosines by
         ' 1, which holds because the angles are a few microradians. The scale multiplies the
         ' rotated vector before the translation is added below.
