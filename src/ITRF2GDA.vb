@@ -475,7 +475,7 @@ Public Class ITRF2GDA
             If (Left(DMS, 1)) = "-" Then DD = DD * -1 ' The sign is taken from the string so that "-0 30 00" is negative too
             ' "N8" follows the current culture, so the decimal and group separators can differ
             ' between machines.
-            DMStoDD = Convert.ToDouble(DD).ToString("N8")
+            DMStoDD = DD.ToString("N8")
         Catch
             DMStoDD = "000.00000000"
         End Try
@@ -497,7 +497,7 @@ Public Class ITRF2GDA
         coordinate *= 60
         Dim seconds = coordinate
 
-        Dim PadChar As Char = Char.Parse("0")
+        Dim PadChar As Char = "0"c
 
         Dim degree_str = degrees.ToString()
         Dim minute_str = minutes.ToString().PadLeft(2, PadChar)
@@ -549,19 +549,16 @@ Public Class ITRF2GDA
         Zone = UTMZone
         Northing = Xnew(1)
         Easting = Xnew(0)
-
-        Exit Sub
     End Sub
 
     ''' <summary>
     ''' For example, longitude 151.2 gives Floor(331.2 / 6) + 1 = 56. No exception zones are
     ''' applied, and 180 itself would give 61.
     ''' </summary>
-    Public Shared Function Calculate_Zone(Lontitude As Double) As Integer
+    Public Shared Function Calculate_Zone(Longitude As Double) As Integer
         'The longitude zone is an int value from 1 to 60 denoting the UTM longitude zone. 
         'The first zone (zone 1) starts at 180W longitude and goes to 174W. The zone number then increases as longitude increases.
-        Calculate_Zone = Math.Floor((Lontitude + 180) / 6) + 1
-        Exit Function
+        Calculate_Zone = Math.Floor((Longitude + 180) / 6) + 1
     End Function
     Private Shared Function DegToRad(deg As Object) As Double
         Return (deg / 180 * Math.PI)
@@ -771,7 +768,6 @@ Public Class ITRF2GDA
         UTMXYToLatLon(x, y, zone, southhemi, latlong)
         longDD = RadToDeg(latlong(1))
         latDD = RadToDeg(latlong(0))
-        Exit Sub
     End Sub
 
 #End Region
