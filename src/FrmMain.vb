@@ -201,8 +201,6 @@ Public Class FrmMain
         Dim zone As Double
         Dim Easting As Double
         Dim Northing As Double
-        Dim centAngle As Double
-        Dim centMerid As Double
 
         zone = Math.Floor((Val(Tblon.Text) + 180.0) / 6.0) + 1
         ITRF2GDA.ConvertLatLongtoUTM(Val(Tblat.Text), Val(Tblon.Text), Northing, Easting, zone)
@@ -222,8 +220,6 @@ Public Class FrmMain
         Dim Easting As Double
         Dim Northing As Double
         Dim zone As Double
-        Dim centMerid As Double
-        Dim centAngle As Double
 
         ' DDtoDMS returns degrees, minutes and seconds separated by single spaces. The split needs
         ' at least three parts.
@@ -407,9 +403,9 @@ Public Class FrmMain
     Private Sub TbUTM_Leave(sender As Object, e As EventArgs) Handles Tbeast.Leave, Tbnorth.Leave, Tbzone.Leave, Tbzone.Leave, RbSouthern.Click, RbNorthern.Click
         Dim lat As Double
         Dim lon As Double
-        Dim Northern As Boolean = RbSouthern.Checked
+        Dim Southern As Boolean = RbSouthern.Checked
         If Tbzone.Text = "" Then Exit Sub
-        ITRF2GDA.ConvertUTMToLatLong(Val(Tbeast.Text), Val(Tbnorth.Text), Val(Tbzone.Text), Northern, lat, lon)
+        ITRF2GDA.ConvertUTMToLatLong(Val(Tbeast.Text), Val(Tbnorth.Text), Val(Tbzone.Text), Southern, lat, lon)
         Tblat.Text = Format(lat, "#0.00000000")
         Tblon.Text = Format(lon, "#0.00000000")
         ' This reuses the decimal leave handlers to refresh the DMS boxes and the hemisphere.
