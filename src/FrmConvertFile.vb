@@ -134,12 +134,12 @@ Public Class FrmConvertFile
     End Sub
 
     '  allow incoming files to be dragged and dropped directly into the text box
-    Private Sub TxtInputFile_DragEnter(sender As Object, e As DragEventArgs) Handles TbInputFile.DragEnter
+    Private Sub TbInputFile_DragEnter(sender As Object, e As DragEventArgs) Handles TbInputFile.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All
         End If
     End Sub
-    Private Sub TxtInputFile_DragDrop(sender As Object, e As DragEventArgs) Handles TbInputFile.DragDrop
+    Private Sub TbInputFile_DragDrop(sender As Object, e As DragEventArgs) Handles TbInputFile.DragDrop
         ' Handle FileDrop data.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Assign the file names to a string array, in 
